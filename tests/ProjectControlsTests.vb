@@ -50,10 +50,12 @@ Public Class TransparentUpDownTests
         Return upDown.Controls("lblValue").Text
     End Function
 
-    ' Raises the arrow's own MouseDown or MouseUp, as a press or release of the left button does.
-    Private Shared Sub Mouse(arrow As Button, onMouse As String)
-        GetType(Control).GetMethod(onMouse, BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(arrow, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+    ' Presses the arrow's left button, lets the form's message loop run, then releases it, as a user holding it does.
+    Private Shared Sub Hold(arrow As Button, milliseconds As Integer)
+        Dim mouseArgs = {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)}
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(arrow, mouseArgs)
+        Pump(milliseconds)
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(arrow, mouseArgs)
     End Sub
 
     Private Shared Sub Pump(milliseconds As Integer)
@@ -77,9 +79,10 @@ Public Class TransparentUpDownTests
         End Using
     End Sub
 
+    ' FormatString stays Nothing here, so the label shows the general Decimal format.
     <Fact>
     Public Sub StepsClampAtLimitsAndRaiseNothingWhenTextStays()
-        Using upDown As New TransparentUpDown With {.Minimum = 1, .Maximum = 10, .Increment = 4, .Value = 9},
+        Using upDown As New TransparentUpDown With {.Minimum = 0.5D, .Maximum = 10, .Increment = 4, .Value = 9},
               form = Shown(upDown)
             Arrow(upDown, "udUp").PerformClick()
             Assert.Equal(10D, upDown.Value)
@@ -88,20 +91,10 @@ Public Class TransparentUpDownTests
             For i = 1 To 3
                 Arrow(upDown, "udDown").PerformClick()
             Next
-            Assert.Equal(1D, upDown.Value)
-            Assert.Equal("1", Shows(upDown))
+            Assert.Equal(0.5D, upDown.Value)
+            Assert.Equal(0.5D.ToString(), Shows(upDown))
             Arrow(upDown, "udDown").PerformClick()
             Assert.Equal(4, changes)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub NothingFormatStringGivesGeneralFormat()
-        Using upDown As New TransparentUpDown With {.Maximum = 10, .Increment = 1, .Value = 1.5D},
-              form = Shown(upDown)
-            Assert.Equal(1.5D.ToString(), Shows(upDown))
-            Arrow(upDown, "udUp").PerformClick()
-            Assert.Equal(2.5D.ToString(), Shows(upDown))
         End Using
     End Sub
 
@@ -109,16 +102,12 @@ Public Class TransparentUpDownTests
     Public Sub HoldingAnArrowRepeatsItsStepUntilReleased()
         Using upDown As New TransparentUpDown With {.Maximum = 1000, .Increment = 1, .Value = 500, .ScrollTime = 10},
               form = Shown(upDown)
-            Mouse(Arrow(upDown, "udUp"), "OnMouseDown")
-            Pump(300)
-            Mouse(Arrow(upDown, "udUp"), "OnMouseUp")
+            Hold(Arrow(upDown, "udUp"), 300)
             Dim released = upDown.Value
             Assert.True(released > 502D, $"only {released} after holding the up arrow")
             Pump(100)
             Assert.Equal(released, upDown.Value)
-            Mouse(Arrow(upDown, "udDown"), "OnMouseDown")
-            Pump(300)
-            Mouse(Arrow(upDown, "udDown"), "OnMouseUp")
+            Hold(Arrow(upDown, "udDown"), 300)
             Assert.True(upDown.Value < released - 2D, $"only {upDown.Value} after holding the down arrow")
         End Using
     End Sub
@@ -128,9 +117,7 @@ Public Class TransparentUpDownTests
         Using upDown As New TransparentUpDown With {.Maximum = 1000, .Increment = 1, .ScrollTime = 0},
               form = Shown(upDown)
             Assert.Equal(1, upDown.ScrollTime)
-            Mouse(Arrow(upDown, "udUp"), "OnMouseDown")
-            Pump(100)
-            Mouse(Arrow(upDown, "udUp"), "OnMouseUp")
+            Hold(Arrow(upDown, "udUp"), 100)
             Assert.True(upDown.Value > 1D)
         End Using
     End Sub
