@@ -34,7 +34,7 @@ End Class
 Public Class TransparentUpDownTests
     Private changes As Integer
 
-    Private Function Shown(upDown As TransparentUpDown) As Form
+    Private Function Shown(ByVal upDown As TransparentUpDown) As Form
         Dim form As New Form
         form.Controls.Add(upDown)
         form.Show()
@@ -42,23 +42,23 @@ Public Class TransparentUpDownTests
         Return form
     End Function
 
-    Private Shared Function Arrow(upDown As TransparentUpDown, name As String) As Button
+    Private Shared Function Arrow(ByVal upDown As TransparentUpDown, ByVal name As String) As Button
         Return CType(upDown.Controls(name), Button)
     End Function
 
-    Private Shared Function Shows(upDown As TransparentUpDown) As String
+    Private Shared Function Shows(ByVal upDown As TransparentUpDown) As String
         Return upDown.Controls("lblValue").Text
     End Function
 
     ' Presses the arrow's left button, lets the form's message loop run, then releases it, as a user holding it does.
-    Private Shared Sub Hold(arrow As Button, milliseconds As Integer)
+    Private Shared Sub Hold(ByVal arrow As Button, ByVal milliseconds As Integer)
         Dim mouseArgs = {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)}
         GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(arrow, mouseArgs)
         Pump(milliseconds)
         GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(arrow, mouseArgs)
     End Sub
 
-    Private Shared Sub Pump(milliseconds As Integer)
+    Private Shared Sub Pump(ByVal milliseconds As Integer)
         Dim stopAt = DateTime.Now.AddMilliseconds(milliseconds)
         Do While DateTime.Now < stopAt
             Application.DoEvents()
@@ -124,14 +124,13 @@ Public Class TransparentUpDownTests
 
     <Fact>
     Public Sub ValueFromCallerIsShownAndFormattedOnLoad()
-        Using upDown As New TransparentUpDown With {.FormatString = "0.0", .Value = 3}
-            Using form = Shown(upDown)
-                Assert.Equal(3D.ToString("0.0"), Shows(upDown))
-                upDown.Value = 7
-                Assert.Equal(7D, upDown.Value)
-                Assert.Equal("7", Shows(upDown))
-                Assert.Equal(1, changes)
-            End Using
+        Using upDown As New TransparentUpDown With {.FormatString = "0.0", .Value = 3},
+              form = Shown(upDown)
+            Assert.Equal(3D.ToString("0.0"), Shows(upDown))
+            upDown.Value = 7
+            Assert.Equal(7D, upDown.Value)
+            Assert.Equal("7", Shows(upDown))
+            Assert.Equal(1, changes)
         End Using
     End Sub
 End Class
