@@ -69,7 +69,7 @@ Public Class TransparentUpDown
         End Get
         Set(ByVal myValue As Decimal)
             _value = myValue
-            lblValue.Text = _value
+            lblValue.Text = _value.ToString(_formatstring)
         End Set
     End Property
 

@@ -123,13 +123,13 @@ Public Class TransparentUpDownTests
     End Sub
 
     <Fact>
-    Public Sub ValueFromCallerIsShownAndFormattedOnLoad()
+    Public Sub ValueFromCallerIsShownFormattedOnLoadAndWhenSet()
         Using upDown As New TransparentUpDown With {.FormatString = "0.0", .Value = 3},
               form = Shown(upDown)
             Assert.Equal(3D.ToString("0.0"), Shows(upDown))
             upDown.Value = 7
             Assert.Equal(7D, upDown.Value)
-            Assert.Equal("7", Shows(upDown))
+            Assert.Equal(7D.ToString("0.0"), Shows(upDown))
             Assert.Equal(1, changes)
         End Using
     End Sub
