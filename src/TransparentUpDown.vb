@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class TransparentUpDown
     Private _value As Decimal
-    Private _minumum As Decimal
+    Private _minimum As Decimal
     Private _maximum As Decimal
     Private _increment As Decimal
     Private _formatstring As String
@@ -82,16 +82,16 @@ Public Class TransparentUpDown
 
     Private Sub udDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles udDown.Click
         _value = _value - _increment
-        If _value < _minumum Then _value = _minumum
+        If _value < _minimum Then _value = _minimum
         lblValue.Text = _value.ToString(_formatstring)
     End Sub
 
     Public Property Minimum() As Decimal
         Get
-            Return _minumum
+            Return _minimum
         End Get
         Set(ByVal myMinimum As Decimal)
-            _minumum = myMinimum
+            _minimum = myMinimum
         End Set
     End Property
 
